@@ -12,7 +12,7 @@ Imports System.Math
 Imports System.Array
 
 
-Public Module MainModule
+Partial Public Module MainModule
 
     <STAThread()> _
     Public Sub Main()

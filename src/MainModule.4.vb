@@ -1,6 +1,6 @@
 Imports System.Text
 
-Public Module MainModule
+Partial Public Module MainModule
     Public MUnits, LastMUnits, DEPTH, LastDepth, TENSION, LastTension, SPEED, MMD As String
     Public DiffTenZero As Double
     Public ProfileTableFileName As String
@@ -13,22 +13,6 @@ Public Module MainModule
     Public HideMilliAmpsText As Boolean ' Battery Current Display Option
     Public HideVoltsText As Boolean ' Battery Voltage Display Option
     Public BatteryDischarge As Boolean ' Battery Discharging 
-    Public oCP As Rs232
-    Public SetLineSize As LineSizeForm ' Linesize Menu For Main Model
-    Public SetLineSize3K As LineSizeForm3K ' Linesize Menu For 3K Model
-    Public SetMMD As MMDForm ' Manual Mark Detect Menu
-    Public MainMenu As MenuForm ' Main Display
-    Public SetUnits As unitsform
-    Public SetTensionScale As ScaleForm
-    Public TensionSettings As TensionButtonForm
-    Public AutoCorrSettings As DepthCorrForm
-    Public AlarmVolume As VolumeForm
-    Public EncoderStatus As EncoderStatusForm
-    Public DepthMenu As DepthForm
-    Public TensionOutput As TensionOutputForm
-    Public HeadMenu As HeadForm ' Wireline Head Menu
-    Public SliderValue As String
-    Public AlarmSliderValue As String
     Public StrongMarks, AllMarks As String
     Public MarkRatioNumber As Double
     Public AddSubIncrement As String ' The Distance We Can Add / Sub To Current Depth

@@ -57,7 +57,6 @@ Partial Public Module MainModule
     ''' 1,000,000 clusters is 4,096,000,000 bytes, which is above the Integer limit of
     ''' 2,147,483,647.
     ''' </summary>
-    Private Declare Function GetDiskFreeSpace Lib "kernel32" Alias "GetDiskFreeSpaceA" (ByVal lpRootPathName As String, ByRef lpSectorsPerCluster As Integer, ByRef lpBytesPerSector As Integer, ByRef lpNumberOfFreeClusters As Integer, ByRef lpTtoalNumberOfClusters As Integer) As Integer
 
 
     Public WriteBuffer As Byte()
