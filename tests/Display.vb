@@ -95,6 +95,17 @@ Public NotInheritable Class Display
         End SyncLock
     End Function
 
+    ' Waits for the board to get Command after Mark, and fails when it does not.
+    Public Shared Sub Got(ByVal Mark As Integer, ByVal Command As String)
+        Dim Deadline As DateTime = DateTime.Now.AddSeconds(5)
+        Do Until Sent(Mark).Contains(Command)
+            If DateTime.Now > Deadline Then
+                Assert.Contains(Command, Sent(Mark))
+            End If
+            Thread.Sleep(20)
+        Loop
+    End Sub
+
     Public Shared Function SentCount() As Integer
         SyncLock Board.Received
             Return Board.Received.Count
