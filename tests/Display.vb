@@ -11,7 +11,7 @@ Imports Application = System.Windows.Forms.Application
 ' answer its dialogs as an operator would (WhenShown) and read what a user would see.
 Public NotInheritable Class Display
 
-    Public Shared ReadOnly RunFolder As String = NewRunFolder()
+    Public Shared ReadOnly RunFolder As String = Screens.NewRunFolder()
     Public Shared ReadOnly Board As New Device(0, 0, 0, Nothing)
 
     Shared Sub New()
@@ -30,13 +30,6 @@ Public NotInheritable Class Display
         Ui.Start()
         Started.WaitOne(TimeSpan.FromSeconds(60))
     End Sub
-
-    ' A run folder holds the program's C: and C:\WINDOWS\SECURITY\logs.
-    Public Shared Function NewRunFolder() As String
-        Dim Folder As String = Path.Combine(Path.GetTempPath(), "hoistman-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(Path.Combine(Folder, "C:/WINDOWS/SECURITY/logs"))
-        Return Folder
-    End Function
 
     Public Shared Sub OnUi(ByVal Action As Action)
         MainMenu.Invoke(Action)
@@ -66,6 +59,12 @@ Public NotInheritable Class Display
                               Screen.Close()
                           End Sub)
         OnUi(Sub() Opener.PerformClick())
+    End Sub
+
+    ' Raises one of a control's input events (OnKeyDown, OnDoubleClick ...) as the operator's
+    ' key or mouse would.
+    Public Shared Sub Operate(ByVal Target As Windows.Forms.Control, ByVal Handler As String, ByVal Args As EventArgs)
+        OnUi(Sub() GetType(Windows.Forms.Control).GetMethod(Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {Args}))
     End Sub
 
     Public Shared Sub WaitFor(ByVal Condition As Func(Of Boolean), Optional ByVal Seconds As Integer = 10)
@@ -116,6 +115,13 @@ End Class
 
 ' What an operator does on any screen, in the display's process or in a driver of its own.
 Public Module Screens
+
+    ' A run folder holds the program's C: and C:\WINDOWS\SECURITY\logs.
+    Public Function NewRunFolder() As String
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "hoistman-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(Folder, "C:/WINDOWS/SECURITY/logs"))
+        Return Folder
+    End Function
 
     ' The text of every message box shown, which is then closed as its OK would.
     Public ReadOnly Messages As New List(Of String)

@@ -126,4 +126,26 @@ Public Class MainWindowTests
         Display.OnUi(Sub() MainMenu.ResetButton.PerformClick())
     End Sub
 
+    <Fact>
+    Public Sub TheGainSliderSendsTheGainAndSavesIt()
+        Display.OnUi(Sub() MMD_CCLnot = False)
+        Dim Before As Double = Display.OnUi(Function() MainMenu.AxSlider1.Value)
+        Dim Mark As Integer = Display.SentCount()
+        Display.Operate(MainMenu.AxSlider1, "OnKeyDown", New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.Left))
+        Dim Gain As Integer = CInt((Before - 1) * 25.5)
+        Display.Got(Mark, "COM2 c" & Format(Gain, "0000"))
+        Assert.Equal(CStr(Before - 1), Display.Log(DATFileName)(0).Split(","c)(4).Trim(""""c))
+        Display.Operate(MainMenu.AxSlider1, "OnKeyDown", New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.Right))
+        Display.OnUi(Sub() MMD_CCLnot = True)
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClickShowsAndHidesTheBatteryCurrent()
+        Display.Board.Control("milliamps 150")
+        Display.Operate(MainMenu.MilliAmpsTextBox, "OnDoubleClick", EventArgs.Empty)
+        Display.WaitFor(Function() MainMenu.MilliAmpsLabel.Visible AndAlso MainMenu.MilliAmpsTextBox.Text <> "")
+        Display.Operate(MainMenu.MilliAmpsTextBox, "OnDoubleClick", EventArgs.Empty)
+        Display.WaitFor(Function() Not MainMenu.MilliAmpsLabel.Visible AndAlso MainMenu.MilliAmpsTextBox.Text = "")
+    End Sub
+
 End Class
