@@ -39,12 +39,15 @@ Public NotInheritable Class Display
         Return CType(MainMenu.Invoke(Action), T)
     End Function
 
-    ' Types Value into the next GetInput and presses OK.
-    Public Shared Sub Answer(ByVal Value As String)
-        WhenShown(GetInput, Sub()
-                                GetInput.NewValue.Text = Value
-                                GetInput.OK.PerformClick()
-                            End Sub)
+    ' Types each value into the next GetInput in turn and presses OK.
+    Public Shared Sub Answer(ByVal ParamArray Values() As String)
+        If Values.Length > 0 Then
+            WhenShown(GetInput, Sub()
+                                    GetInput.NewValue.Text = Values(0)
+                                    Answer(Values.Skip(1).ToArray())
+                                    GetInput.OK.PerformClick()
+                                End Sub)
+        End If
     End Sub
 
     ' Presses Yes or No on the next Respond.
