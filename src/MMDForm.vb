@@ -235,6 +235,7 @@ Public Class MMDForm
                 Else
                     DisableMark = "50Ft"
                     WritePort = "XG"
+                    Msg = "Set 50 Feet Magnetic Mark Spacing Command From Hoistman"
                 End If
             End If
             ' The box and DisableMark are updated, and the log line is written, even if the port
