@@ -329,7 +329,7 @@ Public Class StretchParamsForm
         Dim Comment As String = "Line Weight Command From Hoistman"
         ' The lock-out is checked before the dialog opens, so while it applies nothing is asked,
         ' stored or sent.
-        If (Val(SPEED) > 1 Or Val(SPEED < -1)) Then
+        If (Val(SPEED) > 1 Or Val(SPEED) < -1) Then
             MsgBox("YOU CAN'T CHANGE LINE WEIGHT WHILE MOVING!", MsgBoxStyle.Critical, "                   OPERATION LOCKED-OUT!")
             Exit Sub
         End If
@@ -399,7 +399,7 @@ Public Class StretchParamsForm
     '****************************************************************************************************
     Private Sub LineVolumeButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LineVolumeButton.Click
         Dim Comment As String = "Line Volume Command From Hoistman"
-        If (Val(SPEED) > 1 Or Val(SPEED < -1)) Then
+        If (Val(SPEED) > 1 Or Val(SPEED) < -1) Then
             MsgBox("YOU CAN'T CHANGE LINE VOLUME WHILE MOVING!", MsgBoxStyle.Critical, "                   OPERATION LOCKED-OUT!")
             Exit Sub
         End If
@@ -450,7 +450,7 @@ Public Class StretchParamsForm
     '****************************************************************************************************
     Private Sub StretchCoefButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StretchCoefButton.Click
         Dim Comment As String = "Cable Elastic Stretch Coefficient Command From Hoistman"
-        If (Val(SPEED) > 1 Or Val(SPEED < -1)) Then
+        If (Val(SPEED) > 1 Or Val(SPEED) < -1) Then
             MsgBox("YOU CAN'T CHANGE CABLE STRETCH COEF WHILE MOVING!", MsgBoxStyle.Critical, "                   OPERATION LOCKED-OUT!")
             Exit Sub
         End If
