@@ -3,13 +3,14 @@ Imports System.Net.Sockets
 Imports System.Text
 
 ''' <summary>
-''' Sends one ASCII datagram per call to a fixed group address and port, creating a new client each
+''' Sends one ASCII datagram per call to the group address and port, creating a new client each
 ''' time.
 ''' </summary>
 Public Class UDPMulticastSender
-    ' The address and port number for sending messages
+    ' The address and port number for sending messages. The setting GROUP_ADDRESS (an environment
+    ' variable) names the address, 192.168.1.127 when it is not set.
     Private Shared GroupAddress As IPAddress = _
-        System.Net.IPAddress.Parse("192.168.1.127")
+        System.Net.IPAddress.Parse(If(Environment.GetEnvironmentVariable("GROUP_ADDRESS"), "192.168.1.127"))
     Private Shared GroupPort As Int32 = 1900
 
     ' Sends a message to the group.
