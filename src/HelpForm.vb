@@ -25,7 +25,8 @@ Public Class HelpForm
     ''' </summary>
     Private Sub HelpsButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpsButton.Click
 
-        Process.Start("c:\program files\adobe\acrobat 7.0\reader\acrord32.exe", "c:\MANUAL.pdf")
+        ' The document path is quoted so that a backslash in it reaches the reader as it stands.
+        Process.Start("c:\program files\adobe\acrobat 7.0\reader\acrord32.exe", """c:\MANUAL.pdf""")
 
     End Sub
 
