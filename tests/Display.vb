@@ -132,7 +132,16 @@ Public Module Screens
     ' Shows Mono's message boxes to the tests and closes them.
     Public Sub CloseMessageBoxes()
         Dim Closer As New System.Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
+        Dim Waiting As Integer = 0
         AddHandler Closer.Tick, Sub()
+                                    ' A question no test answers is cancelled after 10 s, so the run goes on.
+                                    Waiting = If(GetInput.Visible OrElse Respond.Visible, Waiting + 1, 0)
+                                    If Waiting > 200 Then
+                                        SyncLock Messages
+                                            Messages.Add("Unanswered")
+                                        End SyncLock
+                                        CType(If(GetInput.Visible, GetInput.Cancel, Respond.No), Button).PerformClick()
+                                    End If
                                     For Each Box As Form In Application.OpenForms.Cast(Of Form).ToList()
                                         If Box.GetType().Name = "MessageBoxForm" Then
                                             SyncLock Messages
