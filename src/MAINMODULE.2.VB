@@ -888,7 +888,8 @@ Partial Public Module MainModule
                     MainMenu.DiffIncLabel.Text = "DIFFERENTIAL"
                 End If
 
-                Input(DATFileHandle, szT)                                ' Read Drum Length
+                Input(DATFileHandle, szT)                                ' Read Alarm Volume
+                AlarmVolume.AxSlider2.Value = szT
                 Input(DATFileHandle, szT)                                ' Read Controller Gain
                 MainMenu.AxSlider1.Value = szT
                 GainValue = (MainMenu.AxSlider1.Value) * 25.5
