@@ -53,6 +53,12 @@ Public Class AlarmTests
                      Enter("2400", SetAlarms.TenSD)
                  End Sub)
         Assert.Equal({"Out-Of-Range Value NOT Accepted!", "Out-Of-Range Value NOT Accepted!"}, Messages.Skip(Shown))
+        ' A cancelled entry changes nothing either.
+        WhenShown(GetInput, Sub()
+                                GetInput.NewValue.Text = "1000"
+                                GetInput.Cancel.PerformClick()
+                            End Sub)
+        OnAlarms(Sub() SetAlarms.TenAlarm.PerformClick())
         Assert.Equal("2400", TensionAlarm)
         Display.OnUi(Sub() TensionUnits = "K")
         OnAlarms(Sub() Enter("1300", SetAlarms.TenAlarm))

@@ -11,6 +11,8 @@ Public Class MainWindowTests
         Packet("units F", "mark", "depth 1000", "speed 100", "tension 1500", "direction D")
         Display.WaitFor(Function() MainMenu.DepthBox.Text.Trim() = "304.80" AndAlso MainMenu.TensionBox.Text.Trim() = "1500" AndAlso
                             MainMenu.LineSpeedBox.Text.Trim() = "30.5" AndAlso MainMenu.downarrow.Visible AndAlso Not MainMenu.Uparrow.Visible)
+        ' Going down, the time to the 9144 m max depth alarm: 8839.2 m at 30.5 m/min.
+        Assert.Equal(" 4: 49: 48", MainMenu.ETATextBox.Text)
         Packet("depth 1100")
         Display.WaitFor(Function() Display.Log(DLogFileName).Any(Function(l) l.Contains("F D   335.28")))
         Assert.Contains(Display.Log(LogFileName), Function(l) l.Contains("F D   335.28"))
