@@ -63,23 +63,12 @@ Public Class Device
     Private LastMove As DateTime = DateTime.Now
 
     Shared Sub New()
-        For Each Code As String In "DEFG[HJNMORU:{+|"
-            Widths("C" & Code) = 1
-        Next
-        For Each Code As String In "BK"
-            Widths("C" & Code) = 3
-        Next
-        For Each Code As String In "ALa"
-            Widths("C" & Code) = 4
-        Next
-        For Each Code As String In "CSPTVWXY}-~!@"
-            Widths("C" & Code) = 5
-        Next
-        For Each Code As String In "IZ`"
-            Widths("C" & Code) = 6
-        Next
-        For Each Code As String In "$_=?c()*&%^b"
-            Widths("C" & Code) = 7
+        ' The codes of each width, from 1 to 7 characters.
+        Dim Codes() As String = {"DEFG[HJNMORU:{+|", "", "BK", "ALa", "CSPTVWXY}-~!@", "IZ`", "$_=?c()*&%^b"}
+        For Width As Integer = 1 To Codes.Length
+            For Each Code As Char In Codes(Width - 1)
+                Widths("C" & Code) = Width
+            Next
         Next
     End Sub
 
