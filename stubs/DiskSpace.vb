@@ -19,12 +19,14 @@ Public Module DiskSpace
             End If
             lpBytesPerSector = 512
             lpSectorsPerCluster = 8
+            Dim ClusterBytes As Long = lpBytesPerSector * CLng(lpSectorsPerCluster)
             ' Larger clusters keep the counts within an Integer on large drives.
-            Do While Drive.TotalSize \ (lpBytesPerSector * CLng(lpSectorsPerCluster)) > Integer.MaxValue
+            Do While Drive.TotalSize \ ClusterBytes > Integer.MaxValue
                 lpSectorsPerCluster *= 2
+                ClusterBytes *= 2
             Loop
-            lpTtoalNumberOfClusters = CInt(Drive.TotalSize \ (lpBytesPerSector * CLng(lpSectorsPerCluster)))
-            lpNumberOfFreeClusters = CInt(Drive.AvailableFreeSpace \ (lpBytesPerSector * CLng(lpSectorsPerCluster)))
+            lpTtoalNumberOfClusters = CInt(Drive.TotalSize \ ClusterBytes)
+            lpNumberOfFreeClusters = CInt(Drive.AvailableFreeSpace \ ClusterBytes)
             Return 1
         Catch ex As Exception
             Return 0
