@@ -41,7 +41,7 @@ Public Class AlarmButtons
 
                 ' When the current depth is already shallower than the new surface alarm, both
                 ' arms are cleared here. Nothing in this form sets them back to True.
-                If Val(DEPTH) < CDbl(SurfaceAlarm) Then
+                If Val(DEPTH) < Val(SurfaceAlarm) Then
                     DepthAlarmArmed = False
                     SurfaceShutdownArmed = False
                 End If
@@ -634,7 +634,7 @@ Public Class AlarmButtons
 
             ' The lower bound is strict: the maximum depth must be greater than the surface alarm,
             ' in whichever unit is active.
-            If Val(GetInput.NewValue.Text) > SurfaceAlarm And Val(GetInput.NewValue.Text) <= Depthmax Then
+            If Val(GetInput.NewValue.Text) > Val(SurfaceAlarm) And Val(GetInput.NewValue.Text) <= Depthmax Then
 
                 MaxDepthAlarm = GetInput.NewValue.Text
 

@@ -124,7 +124,7 @@ Partial Public Class MenuForm
 			MaxDepthAlarm = FormatNumber(Val(c2), 0, TriState.UseDefault, TriState.UseDefault, TriState.False)
 			If DepthUnits = "M" Then
 				'UPGRADE_WARNING: Couldn't resolve default property of object MaxDepthAlarm. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-				MaxDepthAlarm = Str(Val(MaxDepthAlarm) * 3.2808399)
+				MaxDepthAlarm = Str(Val(MaxDepthAlarm) * 0.3048)
 			End If
             MainMenu.MaxDepthAlarmLabel.Text = "Max Depth Alarm: " & MaxDepthAlarm
 			Response = "Max Depth Alarm (In Feet) Command From External Source"
@@ -425,7 +425,7 @@ Partial Public Class MenuForm
 			WheelSize = FormatNumber(Val(c2), 4, TriState.UseDefault, TriState.UseDefault, TriState.False)
 			If DepthUnits = "M" Then
 				'UPGRADE_WARNING: Couldn't resolve default property of object WheelSize. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-				WheelSize = Str(Val(WheelSize) * 3.2808399)
+				WheelSize = Str(Val(WheelSize) * 0.3048)
 			End If
 			Response = "Wheel Size (In Feet)Command From External Source"
 		End If
@@ -634,7 +634,7 @@ Partial Public Class MenuForm
 			CCLOffset = Val(FormatNumber(Val(c2), 2, TriState.UseDefault, TriState.UseDefault, TriState.False))
 			If DepthUnits = "M" Then
 				'UPGRADE_WARNING: Couldn't resolve default property of object CCLOffset. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-				CCLOffset = CCLOffset * 3.2808399
+				CCLOffset = CCLOffset * 0.3048
 			End If
 			Response = "CCL Offset (In Feet) Command From External Source"
 		End If
@@ -644,7 +644,7 @@ Partial Public Class MenuForm
 			CCLDelay = FormatNumber(Val(c2), 2, TriState.UseDefault, TriState.UseDefault, TriState.False)
 			If DepthUnits = "M" Then
 				'UPGRADE_WARNING: Couldn't resolve default property of object CCLDelay. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-				CCLDelay = Str(Val(CCLDelay) * 3.2808399)
+				CCLDelay = Str(Val(CCLDelay) * 0.3048)
 			End If
 			Response = "CCL Delay (In Feet) Command From External Source"
 		End If

@@ -88,6 +88,11 @@ Public Class AlarmTests
         OnAlarms(Sub() Enter("40", SetAlarms.MaxDepthAlarmButton))
         Assert.Equal("3000", MaxDepthAlarm)
         Assert.Contains("Out-Of-Range Value NOT Accepted!", Messages.Skip(Shown))
+        ' An empty surface alarm passes the range check as 0, and the max depth alarm is then
+        ' checked against 0.
+        OnAlarms(Sub() Enter("", SetAlarms.SurfAlarm))
+        Display.Got(Mark, "COM1 A0")
+        Assert.Equal("Surface Alarm: ", MainMenu.SurfaceAlarmLabel.Text)
         OnAlarms(Sub()
                      Enter("9144", SetAlarms.MaxDepthAlarmButton)
                      Enter("30.5", SetAlarms.SurfAlarm)

@@ -112,6 +112,13 @@ Public Class MainWindowTests
         Assert.Contains(Display.Log(LogFileName), Function(l) l.EndsWith("Surface Shutdown Enabled Command From External Source"))
         Packet("command J")
         Display.WaitFor(Function() MainMenu.SurfaceShutdownLabel.Text = "SURFACE SHUTDOWN DISABLED")
+        ' In metres the board's feet are turned into metres: 5000 ft is 1524 m, passed at 1828.8 m.
+        Packet("units F", "tension 0", "depth 1000", "command l5000")
+        Display.WaitFor(Function() MainMenu.MaxDepthAlarmLabel.Text = "Max Depth Alarm:  1524")
+        Packet("depth 6000")
+        Display.WaitFor(Function() MainMenu.MaxDepthAlarmTextBox.Visible)
+        Packet("depth 1000", "command l30000")
+        Display.WaitFor(Function() Val(MaxDepthAlarm) = 9144 AndAlso Not MainMenu.MaxDepthAlarmTextBox.Visible)
     End Sub
 
     <Fact>
