@@ -81,8 +81,7 @@ Public Class DepthTests
 
     <Fact>
     Public Sub RawEncoderAndOffsetReadoutsShowTheBoardsValues()
-        Display.Board.Settings("C(") = "1234.56"
-        Display.Board.Settings("C)") = "1230.01"
+        Display.Board.Control("depth 1234.56")
         Display.Board.Settings("C*") = "4.55"
         Dim Shown As New List(Of String)
         For Each Button As Windows.Forms.Button In {DepthMenu.Raw1Button, DepthMenu.Raw2Button, DepthMenu.OffsetButton}
@@ -92,7 +91,7 @@ Public Class DepthTests
                                   End Sub)
             OnDepth(Sub() Button.PerformClick())
         Next
-        Assert.Equal({"Encoder 1 Raw Depth=1234.56", "Encoder 2 Raw Depth=1230.01", "Cummulative Depth Offset=4.55"}, Shown)
+        Assert.Equal({"Encoder 1 Raw Depth=1234.56", "Encoder 2 Raw Depth=1234.56", "Cummulative Depth Offset=4.55"}, Shown)
         Assert.False(TimeDrive)
     End Sub
 

@@ -90,7 +90,7 @@ Public Class Device
                 "CT", "1000", "CU", "0", "CV", "30000", "CW", "1000", "CX", "8.3", "CY", "326",
                 "CZ", "8.96", "C`", "0.80", "C$", "0.00", "C:", "0", "C{", "1", "C}", "0", "C-", "0.0",
                 "C~", "1.00", "C!", "0", "C@", "0", "C_", "0.328", "C=", "600", "C+", "1", "C|", "1",
-                "C?", "0", "Ca", "2.14", "Cc", "12500", "C(", "0.00", "C)", "0.00", "C*", "0.00",
+                "C?", "0", "Ca", "2.14", "Cc", "12500", "C*", "0.00",
                 "C&", "0.00", "C%", "0.00", "C^", "0.00", "Cb", "0.00"}
             For i As Integer = 0 To Defaults.Length - 1 Step 2
                 Settings(Defaults(i)) = Defaults(i + 1)
@@ -152,6 +152,11 @@ Public Class Device
 
     Private Function Kilograms() As Boolean
         Return Settings("CO") = "0"
+    End Function
+
+    ' The encoder raw depth, in feet, that the packets and the queries C( and C) carry.
+    Private Function RawDepth() As String
+        Return Fit(Format(Depth, "0.00"), 7)
     End Function
 
     Private Sub MoveDepth()
@@ -243,6 +248,9 @@ Public Class Device
             Dim Letter As String = Command.Substring(0, 1)
             Dim Argument As String = Command.Substring(1)
             If Letter = "C" Then
+                If Command = "C(" OrElse Command = "C)" Then
+                    Return RawDepth()
+                End If
                 If Settings.ContainsKey(Command) Then
                     Return Fit(Settings(Command), Widths(Command))
                 End If
@@ -282,7 +290,7 @@ Public Class Device
             End If
             Dim ShownSpeed As Double = If(SimSpeed <> 0, SimSpeed, Speed) * Factor
             Dim ShownTension As Double = Tension * If(Kilograms(), 0.4535924, 1)
-            Dim Raw As String = Fit(Format(Depth, "0.00"), 7)
+            Dim Raw As String = RawDepth()
             Return Units & Fit(MarkStatus, 1) & Fit(Direction, 1) & If(Waiting <> "", "c", " ") & If(Depth < 0, "-", " ") &
                 Fit(DepthText, 7) & " " & Fit(Format(ShownSpeed, "0.0"), 6) & " " & Fit(Format(ShownTension, "0"), 6) & " " &
                 Fit(Settings("C&"), 7) & " " & Raw & " " & Raw
@@ -336,7 +344,8 @@ Public Class Device
 
     Public Function Control(ByVal Line As String) As Boolean
         Dim Parts() As String = Line.Trim().Split(New Char() {" "c}, 2)
-        Dim Value As String = If(Parts.Length > 1, Parts(1), "")
+        ' "none" stands for a blank.
+        Dim Value As String = If(Parts.Length > 1 AndAlso Parts(1) <> "none", Parts(1), "")
         SyncLock Me
             Select Case Parts(0).ToLower()
                 Case "depth"
@@ -363,6 +372,13 @@ Public Class Device
                     Flag = CInt(Val(Value))
                 Case "command"
                     Waiting = Value
+                Case "set"
+                    ' "set C% 1.25": the reply to a query.
+                    Dim Query() As String = Value.Split(New Char() {" "c}, 2)
+                    If Not Settings.ContainsKey(Query(0)) Then
+                        Return False
+                    End If
+                    Settings(Query(0)) = If(Query.Length > 1, Query(1), "")
                 Case Else
                     Return False
             End Select
