@@ -56,10 +56,23 @@ Public Class unitsform
     End Sub
 
     ''' <summary>
-    ''' Only an operator's pick is logged; the checks made from code raise no Click.
+    ''' Only an operator's pick is sent to the board and logged; the checks made from code raise
+    ''' no Click. The command is U and the unit's first letter: F, M, P or K.
     ''' </summary>
     Private Sub UnitButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FeetButton.Click, MetersButton.Click, PoundsButton.Click, KGButton.Click
         Dim LogFileString As String
+        If TimeDrive = False Then
+            TimeDrive = True
+            oCP.ClearBothBuffers()
+            Dim encoding As New System.Text.ASCIIEncoding()
+            Dim byteToSend As Byte() = encoding.GetBytes("U" & CType(sender, RadioButton).Text.Substring(0, 1) & Chr(13))
+            Try
+                oCP.WriteToPort(byteToSend)
+            Catch ex As Exception
+                MessageBox.Show("Unable To Send U To Comm Port!")
+            End Try
+            TimeDrive = False
+        End If
         LogFileString = "Set Units To " & CType(sender, RadioButton).Text & " Command From Hoistman"
         Try
             PrintLine(FileHandle, TimeString & " " & LogFileString)

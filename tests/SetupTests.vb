@@ -263,18 +263,20 @@ Public Class SetupTests
     End Sub
 
     <Fact>
-    Public Sub TheUnitsScreenRelabelsTheMainWindowAndLogsThePick()
+    Public Sub AUnitsPickGoesToTheBoardAndTheReadoutsFollow()
         Display.Board.Control("units F")
-        Display.WaitFor(Function() DepthUnits = "M")
+        Display.Board.Control("depth 1000")
+        Display.WaitFor(Function() DepthUnits = "M" AndAlso MainMenu.DepthBox.Text.Trim() = "304.80")
+        Dim Mark As Integer = Display.SentCount()
         OnSetupScreen(SetupMenu.EngMetButton, SetUnits, Sub()
                                                             SetUnits.FeetButton.PerformClick()
                                                             SetUnits.KGButton.PerformClick()
                                                         End Sub)
-        Assert.Equal("F", DepthUnits)
-        Assert.Equal("K", TensionUnits)
-        Assert.Equal("DEPTH (feet)", MainMenu.DepthLabel.Text)
+        Display.Got(Mark, "COM1 UF")
+        Display.Got(Mark, "COM1 UK")
+        Display.WaitFor(Function() MainMenu.DepthBox.Text.Trim() = "1000.00" AndAlso MainMenu.DepthLabel.Text = "DEPTH (feet)" AndAlso
+                            TensionUnits = "K" AndAlso MainMenu.TensionUnitsLabel.Text = "TENSION BAR (X1000 Kgs)")
         Assert.Equal("SPEED  (fpm)", MainMenu.LineSpeedLabel.Text)
-        Assert.Equal("TENSION BAR (X1000 Kgs)", MainMenu.TensionUnitsLabel.Text)
         Assert.Equal(10000, MainMenu.AxSlider.Max)
         Assert.Equal(500, MainMenu.AxMeter.PanelMax)
         Assert.True(Logged(" Set Units To Feet Command From Hoistman"))
@@ -282,9 +284,10 @@ Public Class SetupTests
                                                             SetUnits.MetersButton.PerformClick()
                                                             SetUnits.PoundsButton.PerformClick()
                                                         End Sub)
-        Assert.Equal("DEPTH (meters)", MainMenu.DepthLabel.Text)
-        Assert.Equal(20000, MainMenu.AxSlider.Max)
-        Assert.Equal("P", TensionUnits)
+        Display.Got(Mark, "COM1 UM")
+        Display.Got(Mark, "COM1 UP")
+        Display.WaitFor(Function() MainMenu.DepthBox.Text.Trim() = "304.80" AndAlso MainMenu.DepthLabel.Text = "DEPTH (meters)" AndAlso
+                            TensionUnits = "P" AndAlso MainMenu.AxSlider.Max = 20000)
     End Sub
 
     <Fact>

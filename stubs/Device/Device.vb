@@ -262,6 +262,14 @@ Public Class Device
                 Settings("CJ") = CStr(SpacingLetters.IndexOf(Argument))
             ElseIf Letter = "N" Then
                 Settings("CH") = Argument
+            ElseIf Letter = "U" Then
+                ' Units: F feet or M metres (CN), P pounds or K kilograms (CO).
+                Select Case Argument
+                    Case "F", "M"
+                        Settings("CN") = If(Argument = "F", "1", "0")
+                    Case "P", "K"
+                        Settings("CO") = If(Argument = "P", "1", "0")
+                End Select
             ElseIf Letter = "Z" Then
                 Depth = Val(Argument) / If(Metres(), 0.3048, 1)
             ElseIf Letter = "{" Then
