@@ -189,10 +189,10 @@ Public Class DepthForm
             Catch ex As Exception
                 MessageBox.Show("Unable To Send C To Comm Port!")
             End Try
-            ' A read failure is ignored, and whatever InputStreamString holds is shown as-is,
-            ' which may be empty or stale.
+            ' A short or failed read is reported, and whatever InputStreamString then holds is
+            ' shown.
             Try
-                oCP.Read(7)
+                If oCP.Read(7) <> 7 Then MessageBox.Show("Unable To Read C) From Comm Port!")
             Catch ex As Exception
             End Try
             Encoder2Raw = oCP.InputStreamString
@@ -221,7 +221,7 @@ Public Class DepthForm
                 MessageBox.Show("Unable To Send C To Comm Port!")
             End Try
             Try
-                oCP.Read(7)
+                If oCP.Read(7) <> 7 Then MessageBox.Show("Unable To Read C( From Comm Port!")
             Catch ex As Exception
             End Try
             Encoder1Raw = oCP.InputStreamString
@@ -246,7 +246,7 @@ Public Class DepthForm
                 MessageBox.Show("Unable To Send * To Comm Port!")
             End Try
             Try
-                oCP.Read(7)
+                If oCP.Read(7) <> 7 Then MessageBox.Show("Unable To Read * From Comm Port!")
             Catch ex As Exception
             End Try
             Offset = oCP.InputStreamString

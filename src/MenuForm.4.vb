@@ -121,9 +121,10 @@ Partial Public Class MenuForm
 							'Log CCL reading if condition is met
 							'If CCL window is open, then log the depth + CCL delay
 							If Val(CCLValue) > 224 Or Val(CCLValue) < 32 Then 'This protects against taking a mark at the top of an open window.
-								' Distance moved since the last logged collar. CCLDepth is
-								' stored signed, hence the Abs on both values.
-								CCLSpacing = Format(Math.Abs(Val(DEPTH) - Math.Abs(Val(CCLDepth))), ".0")  'default to feet for measurement
+								' Distance moved since the last logged collar. DEPTH still holds
+								' the last packet's depth with its sign, and CCLDepth is stored
+								' signed, hence the Abs on both values.
+								CCLSpacing = Format(Math.Abs(Math.Abs(Val(DEPTH)) - Math.Abs(Val(CCLDepth))), ".0")  'default to feet for measurement
 								If DepthUnits = "M" Then
 									' CCLWindow is held in feet. For example, 10 ft becomes a
 									' 3.048 m window when depth is in meters.
@@ -135,7 +136,7 @@ Partial Public Class MenuForm
 								' the window since the last one. Several out-of-band ticks
 								' over one collar therefore give a single entry.
 								If Val(CCLSpacing) > WindowWidth Then
-									CCLDepth = DEPTH
+									CCLDepth = Str(Math.Abs(Val(DEPTH)))
 									If Sign = "-" Then CCLDepth = Str(Val(CCLDepth) * -1)
 									MainMenu.MarkSpacingBox.Text = CCLSpacing
 									' The table grows by one element per entry, and ReDim
@@ -650,6 +651,9 @@ Partial Public Class MenuForm
 								' top.
 								CallProcessCommand = True
 							End If
+							' The sign goes onto the new packet's depth once. DEPTH keeps it until the
+							' next packet, so a tick without one shows and checks the same depth.
+							If Sign = "-" Then DEPTH = Str(Val(DEPTH) * -1)
 						End If
 					End If
 				End If
@@ -679,7 +683,6 @@ Partial Public Class MenuForm
 				' Updated on every tick, even one with no new packet.
 				LastTension = TENSION
 
-				If Sign = "-" Then DEPTH = Str(Val(DEPTH) * -1)
 				MainMenu.DepthBox.Text = DEPTH
 
 				If Not MMD_CCLnot Then

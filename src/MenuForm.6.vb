@@ -360,7 +360,7 @@ Partial Public Class MenuForm
                             '******************CCL Spacing Logic*******************
                             If Val(CCLValue) > 49150 Or Val(CCLValue) < 16383 Then
                                 'CCL VOltage Out Of Range ; Must Be Signal
-                                CCLSpacing = (Format(Abs(Val(DEPTH) - Abs(Val(CCLDepth))), ".00"))
+                                CCLSpacing = (Format(Abs(Abs(Val(DEPTH)) - Abs(Val(CCLDepth))), ".00"))
                                 ' A reading counts as a collar only above 49150 or below 16383.
                                 ' Spacing is the distance from the last logged CCL depth.
                                 Dim CCLWindowTrip As Double
@@ -374,7 +374,7 @@ Partial Public Class MenuForm
                                 ' A new depth is logged only when the spacing exceeds the window,
                                 ' so a collar seen on several ticks in a row is recorded once.
                                 If Val(CCLSpacing) > (CCLWindowTrip) Then               'New CCL Depth Must Be Logged, Appended, Etc.
-                                    CCLDepth = DEPTH
+                                    CCLDepth = Str(Abs(Val(DEPTH)))
                                     If Sign = "-" Then              ' On Hoistman Below Surface Multiply Val(CCLDepth) by -1
                                         CCLDepth = Str(Val(CCLDepth) * -1)
                                     End If

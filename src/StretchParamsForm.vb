@@ -176,9 +176,9 @@ Public Class StretchParamsForm
                 MessageBox.Show("Unable To Send C% To Comm Port!")
             End Try
             Try
-                ' A failed or short read is ignored, and whatever InputStreamString then holds is
+                ' A failed or short read is reported, and whatever InputStreamString then holds is
                 ' shown as the stretch.
-                oCP.Read(7)
+                If oCP.Read(7) <> 7 Then MessageBox.Show("Unable To Read C% From Comm Port!")
             Catch wd As Exception
             End Try
             ActualStretch = oCP.InputStreamString
@@ -207,9 +207,9 @@ Public Class StretchParamsForm
                 MessageBox.Show("Unable To Send C^ To Comm Port!")
             End Try
             Try
-                ' A failed or short read is ignored, and whatever InputStreamString then holds is
+                ' A failed or short read is reported, and whatever InputStreamString then holds is
                 ' shown as the stretch.
-                oCP.Read(7)
+                If oCP.Read(7) <> 7 Then MessageBox.Show("Unable To Read C^ From Comm Port!")
             Catch wd As Exception
             End Try
             CalculatedStretch = oCP.InputStreamString
@@ -248,12 +248,21 @@ Public Class StretchParamsForm
                 ' switched back on only once TimeDrive is cleared.
                 MainMenu.Timer1.Enabled = False
                 Dim CrLf As String = ControlChars.CrLf
+                Dim CharsRead As Integer = -1
                 Try
                     ' 2709 bytes is 301 fields of 9 characters: one leading field plus the 300
                     ' taken by the loop below.
-                    oCP.Read(2709)
+                    CharsRead = oCP.Read(2709)
                 Catch wd As Exception
                 End Try
+                ' A short or failed read leaves no table to show or save.
+                If CharsRead <> 2709 Then
+                    oCP.ClearBothBuffers()
+                    TimeDrive = False
+                    MainMenu.Timer1.Enabled = True
+                    MessageBox.Show("Unable To Read d From Comm Port!")
+                    Exit Sub
+                End If
                 Dim whole_string As Object = oCP.InputStreamString
                 Dim i, step_size As Integer
                 Dim one_piece As String

@@ -31,11 +31,11 @@ Public Class UDPMulticastSender
             ' Send the data to the group address.
             sendClient.Send(data, data.Length, endpoint)
 
-            ' Close the client.
-            sendClient.Close()
-
         Catch ex As Exception
 
+        Finally
+            ' Close the client, after a failed send too.
+            sendClient.Close()
         End Try
 
     End Sub

@@ -16,6 +16,15 @@ Public Class MainWindowTests
         Packet("depth 1100")
         Display.WaitFor(Function() Display.Log(DLogFileName).Any(Function(l) l.Contains("F D   335.28")))
         Assert.Contains(Display.Log(LogFileName), Function(l) l.Contains("F D   335.28"))
+        ' A board that does not answer leaves the last depth on every tick, sign and all.
+        Packet("depth -1000")
+        Display.WaitFor(Function() MainMenu.DepthBox.Text.Trim() = "-304.8")
+        SyncLock Display.Board
+            For Tick As Integer = 1 To 4
+                Threading.Thread.Sleep(150)
+                Assert.Equal("-304.8", Display.OnUi(Function() MainMenu.DepthBox.Text.Trim()))
+            Next
+        End SyncLock
     End Sub
 
     <Fact>
@@ -101,6 +110,11 @@ Public Class MainWindowTests
         Packet("ccl 240")
         Display.WaitFor(Function() CCLTableArray.Any(Function(d) Val(d) = 914.4))
         Assert.Contains(Display.Log(CCLLogFileName), Function(l) l.EndsWith("   914.4"))
+        ' Above the zero point a collar keeps its minus sign.
+        Packet("ccl 127", "depth -1000")
+        Display.WaitFor(Function() MainMenu.DepthBox.Text.Trim() = "-304.8")
+        Packet("ccl 240")
+        Display.WaitFor(Function() CCLTableArray.Any(Function(d) Val(d) = -304.8))
         Packet("ccl 127")
         Display.OnUi(Sub() MMD_CCLnot = True)
     End Sub

@@ -94,6 +94,15 @@ Public Class StretchTests
         Dim SavedText As String = File.ReadAllText(Saved)
         Assert.Contains("Panel Depth In Meters", SavedText)
         Assert.EndsWith(Table, SavedText)
+        ' A board that does not answer in time leaves no table to show or save.
+        Dim Shown As Integer = Messages.Count
+        Display.Reply(True)
+        WhenShown(ProfileTable, Sub() ProfileTable.Close())
+        SyncLock Display.Board
+            OnStretch(Sub() StretchParams.StretchProfileButton.PerformClick())
+        End SyncLock
+        Assert.Contains("Unable To Read d From Comm Port!", Messages.Skip(Shown))
+        Assert.Equal(Before.Length + 1, Directory.GetFiles(Path.Combine(Display.RunFolder, "C:"), "??????.txt").Length)
         Display.Board.Control("tension 0")
     End Sub
 
