@@ -16,7 +16,7 @@ Public Class HelpTests
         File.Delete(Record)
         OnHelp(Sub() HelpMenu.HelpsButton.PerformClick())
         Dim Deadline As DateTime = DateTime.Now.AddSeconds(20)
-        Do Until File.Exists(Record) OrElse DateTime.Now > Deadline
+        Do Until (File.Exists(Record) AndAlso File.ReadAllText(Record).Trim() <> "") OrElse DateTime.Now > Deadline
             Thread.Sleep(100)
         Loop
         Assert.Equal("c:\MANUAL.pdf", File.ReadAllText(Record).Trim())
