@@ -67,7 +67,7 @@ Partial Public Class MenuForm
 		If (c = "=") Then
 			If DepthUnits = "M" Then
 				'UPGRADE_WARNING: Couldn't resolve default property of object AddSubIncrement. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-				AddSubIncrement = Format(Val(c2) * 0.30480000000000002, ".00")
+				AddSubIncrement = Format(Val(c2) * 0.3048, ".00")
                 DepthMenu.AddFootButton.Text = "Add " & AddSubIncrement & " Mt"
                 DepthMenu.SubFootButton.Text = "Sub " & AddSubIncrement & " Mt"
 				Response = "Add/Subtract Increment In Feet From External Source"
@@ -156,7 +156,7 @@ Partial Public Class MenuForm
 			TensionAlarm = FormatNumber(Val(c2), 0, TriState.UseDefault, TriState.UseDefault, TriState.False)
 			If TensionUnits = "K" Then
 				'UPGRADE_WARNING: Couldn't resolve default property of object TensionAlarm. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-				TensionAlarm = Str(System.Math.Round(Val(TensionAlarm) * 0.45359239999999999))
+				TensionAlarm = Str(System.Math.Round(Val(TensionAlarm) * 0.4535924))
 			End If
             MainMenu.TensionAlarmLabel.Text = "Tension Alarm: " & TensionAlarm
 			Response = "Tension Alarm Value (In Lbs) Command From External Source"
@@ -167,7 +167,7 @@ Partial Public Class MenuForm
 			TensionSD = FormatNumber(Val(c2), 0, TriState.UseDefault, TriState.UseDefault, TriState.False)
 			If TensionUnits = "K" Then
 				'UPGRADE_WARNING: Couldn't resolve default property of object TensionSD. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-				TensionSD = Str(System.Math.Round(Val(TensionSD) * 0.45359239999999999))
+				TensionSD = Str(System.Math.Round(Val(TensionSD) * 0.4535924))
 			End If
             MainMenu.TensionSDLabel.Text = "Tension Shutdown Alarm: " & TensionSD
 			Response = "Tension Shutdown Value (In Lbs) Command From External Source"
@@ -178,7 +178,7 @@ Partial Public Class MenuForm
 			DeltaTensionAlarm = FormatNumber(Val(c2), 0, TriState.UseDefault, TriState.UseDefault, TriState.False)
 			If TensionUnits = "K" Then
 				'UPGRADE_WARNING: Couldn't resolve default property of object DeltaTensionAlarm. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-				DeltaTensionAlarm = Str(System.Math.Round(Val(DeltaTensionAlarm) * 0.45359239999999999))
+				DeltaTensionAlarm = Str(System.Math.Round(Val(DeltaTensionAlarm) * 0.4535924))
 			End If
             MainMenu.DiffTensionLabel.Text = "Diff Tension Alarm: " & DeltaTensionAlarm
 			Response = "Diff Tension Alarm Value (In Lbs) Command From External Source"
@@ -189,7 +189,7 @@ Partial Public Class MenuForm
 			DeltaTensionSD = FormatNumber(Val(c2), 0, TriState.UseDefault, TriState.UseDefault, TriState.False)
 			If TensionUnits = "K" Then
 				'UPGRADE_WARNING: Couldn't resolve default property of object DeltaTensionSD. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-				DeltaTensionSD = Str(System.Math.Round(Val(DeltaTensionSD) * 0.45359239999999999))
+				DeltaTensionSD = Str(System.Math.Round(Val(DeltaTensionSD) * 0.4535924))
 			End If
             MainMenu.DiffTensionSDLabel.Text = "Diff Tension Shutdown Alarm: " & DeltaTensionSD
 			Response = "Diff Tension Shutdown Value (In Lbs) Command From External Source"
@@ -398,7 +398,7 @@ Partial Public Class MenuForm
 			ToolWeight = FormatNumber(Val(c2), 1, TriState.UseDefault, TriState.UseDefault, TriState.False)
 			If TensionUnits = "K" Then
 				'UPGRADE_WARNING: Couldn't resolve default property of object ToolWeight. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-				ToolWeight = Str(System.Math.Round(Val(ToolWeight) * 0.45359239999999999))
+				ToolWeight = Str(System.Math.Round(Val(ToolWeight) * 0.4535924))
 			End If
 			Response = "Tool Weight (In Lbs)Command From External Source"
 		End If
