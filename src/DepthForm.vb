@@ -41,19 +41,19 @@ Public Class DepthForm
                     Annotation = "Strong Mark Ratio Before SET DEPTH Command Issued"
                     Try
                         PrintLine(FileHandle, TimeString + " Strong: " + _
-                                  CStr(StrongMarks) + " All: " + CStr(AllMarks) + " " + Annotation)
+                                  StrongMarks + " All: " + AllMarks + " " + Annotation)
                     Catch
                         MsgBox("Error Appending To Hoistman Log File")
                     End Try
                     Try
                         PrintLine(MirrorLogFileHandle, TimeString + " Strong: " + _
-                                           CStr(StrongMarks) + " All: " + CStr(AllMarks) + " " + Annotation)
+                                           StrongMarks + " All: " + AllMarks + " " + Annotation)
                     Catch
                         MsgBox("Error Appending To Hoistman Log File")
                     End Try
                     Try
                         PrintLine(MMKFileHandle, TimeString + " Strong: " + _
-                                           CStr(StrongMarks) + " All: " + CStr(AllMarks) + " " + Annotation)
+                                           StrongMarks + " All: " + AllMarks + " " + Annotation)
                     Catch
                         MsgBox("Error Appending To Hoistman Log File")
                     End Try
@@ -76,7 +76,7 @@ Public Class DepthForm
                         TimeDrive = True
                         oCP.ClearBothBuffers()
                         ' Example: depth "1500.5" goes out as "Z1500.5" plus a carriage return.
-                        WritePort = "Z" + CStr(DEPTH.Trim)
+                        WritePort = "Z" + DEPTH.Trim
                         ByteArray = Encoding.GetBytes(WritePort + Chr(13))
                         Try
                             oCP.WriteToPort(ByteArray)
@@ -87,12 +87,12 @@ Public Class DepthForm
                     End If
                     Annotation = "Set Depth Command From Hoistman"
                     Try
-                        PrintLine(FileHandle, TimeString + " " + CStr(DEPTH) + " " + Annotation)
+                        PrintLine(FileHandle, TimeString + " " + DEPTH + " " + Annotation)
                     Catch
                         MsgBox("Error Appending To Hoistman Log File")
                     End Try
                     Try
-                        PrintLine(MirrorLogFileHandle, TimeString + " " + CStr(DEPTH) + " " + Annotation)
+                        PrintLine(MirrorLogFileHandle, TimeString + " " + DEPTH + " " + Annotation)
                     Catch
                         MsgBox("Error Appending To Hoistman Log File")
                     End Try
@@ -301,7 +301,7 @@ Public Class DepthForm
                         End If
                         ' Example: shim "2.5" goes out as "%2.5" plus a carriage return. It is
                         ' sent as entered for both units.
-                        WritePort = "%" + CStr(ShimAnnotation.Trim)
+                        WritePort = "%" + ShimAnnotation.Trim
                         Dim Encoding As New System.Text.ASCIIEncoding
                         Dim ByteArray() As Byte = Encoding.GetBytes(WritePort + vbCr)
                         Try
@@ -397,7 +397,7 @@ Public Class DepthForm
                         DepthMenu.SubFootButton.Text = "Sub " + AddSubIncrement + " Ft"
                         Annotation = "Add/Sub Increment In Feet Command From Hoistman"
                     End If
-                    WritePort = "=" + CStr(AddSubAnnotation.Trim)
+                    WritePort = "=" + AddSubAnnotation.Trim
                     ' Uses the form-level Encoding and ByteArray fields, not local copies.
                     ByteArray = Encoding.GetBytes(WritePort + vbCr)
                     Try

@@ -72,18 +72,14 @@ Partial Public Class LineSizeForm
                     DebugOutput = "Set Line Size 5/16 Command From Hoistman"
                     'Write To Debug File
                     Try
-                        Dim atmp As Integer
-                        atmp = FileHandle
-                        PrintLine(atmp, TimeString + " " + DebugOutput)
+                        PrintLine(FileHandle, TimeString + " " + DebugOutput)
                     Catch
                         MsgBox("Error Appending To Hoistman Log File")
                     Finally
                         ' nothing to do
                     End Try
                     Try
-                        Dim atmp As Integer
-                        atmp = MirrorLogFileHandle
-                        PrintLine(atmp, TimeString + " " + DebugOutput)
+                        PrintLine(MirrorLogFileHandle, TimeString + " " + DebugOutput)
                     Catch
                         MsgBox("Error Appending To Hoistman Log File")
                     Finally
@@ -93,18 +89,14 @@ Partial Public Class LineSizeForm
                     DebugOutput = "New Line Weight"
                     'Write To Debug File
                     Try
-                        Dim atmp As Integer
-                        atmp = FileHandle
-                        PrintLine(atmp, TimeString + " " + LineWeight + " " + DebugOutput)
+                        PrintLine(FileHandle, TimeString + " " + LineWeight + " " + DebugOutput)
                     Catch
                         MsgBox("Error Appending To Hoistman Log File")
                     Finally
                         ' nothing to do
                     End Try
                     Try
-                        Dim atmp As Integer
-                        atmp = MirrorLogFileHandle
-                        PrintLine(atmp, TimeString + " " + LineWeight + " " + DebugOutput)
+                        PrintLine(MirrorLogFileHandle, TimeString + " " + LineWeight + " " + DebugOutput)
                     Catch
                         MsgBox("Error Appending To Hoistman Log File")
                     Finally
@@ -113,18 +105,14 @@ Partial Public Class LineSizeForm
                     DebugOutput = "New Line Volume"
                     'Write To Debug File
                     Try
-                        Dim atmp As Integer
-                        atmp = FileHandle
-                        PrintLine(atmp, TimeString + " " + LineVolume + " " + DebugOutput)
+                        PrintLine(FileHandle, TimeString + " " + LineVolume + " " + DebugOutput)
                     Catch
                         MsgBox("Error Appending To Hoistman Log File")
                     Finally
                         ' nothing to do
                     End Try
                     Try
-                        Dim atmp As Integer
-                        atmp = MirrorLogFileHandle
-                        PrintLine(atmp, TimeString + " " + LineVolume + " " + DebugOutput)
+                        PrintLine(MirrorLogFileHandle, TimeString + " " + LineVolume + " " + DebugOutput)
                     Catch
                         MsgBox("Error Appending To Hoistman Log File")
                     Finally
@@ -133,18 +121,14 @@ Partial Public Class LineSizeForm
                     DebugOutput = "New Line Stretch Coefficient"
                     'Write To Debug File
                     Try
-                        Dim atmp As Integer
-                        atmp = FileHandle
-                        PrintLine(atmp, TimeString + " " + StretchCoef + " " + DebugOutput)
+                        PrintLine(FileHandle, TimeString + " " + StretchCoef + " " + DebugOutput)
                     Catch
                         MsgBox("Error Appending To Hoistman Log File")
                     Finally
                         ' nothing to do
                     End Try
                     Try
-                        Dim atmp As Integer
-                        atmp = MirrorLogFileHandle
-                        PrintLine(atmp, TimeString + " " + StretchCoef + " " + DebugOutput)
+                        PrintLine(MirrorLogFileHandle, TimeString + " " + StretchCoef + " " + DebugOutput)
                     Catch
                         MsgBox("Error Appending To Hoistman Log File")
                     Finally
@@ -153,18 +137,14 @@ Partial Public Class LineSizeForm
                     DebugOutput = "New Sheave Factor"
                     'Write To Debug File
                     Try
-                        Dim atmp As Integer
-                        atmp = FileHandle
-                        PrintLine(atmp, TimeString + " " + SheaveFactor + " " + DebugOutput)
+                        PrintLine(FileHandle, TimeString + " " + SheaveFactor + " " + DebugOutput)
                     Catch
                         MsgBox("Error Appending To Hoistman Log File")
                     Finally
                         ' nothing to do
                     End Try
                     Try
-                        Dim atmp As Integer
-                        atmp = MirrorLogFileHandle
-                        PrintLine(atmp, TimeString + " " + SheaveFactor + " " + DebugOutput)
+                        PrintLine(MirrorLogFileHandle, TimeString + " " + SheaveFactor + " " + DebugOutput)
                     Catch
                         MsgBox("Error Appending To Hoistman Log File")
                     Finally
@@ -173,18 +153,14 @@ Partial Public Class LineSizeForm
                     DebugOutput = "New Deep Grooved Sheave Factor"
                     'Write To Debug File
                     Try
-                        Dim atmp As Integer
-                        atmp = FileHandle
-                        PrintLine(atmp, TimeString + " " + SheaveFactorDeepGroove + " " + DebugOutput)
+                        PrintLine(FileHandle, TimeString + " " + SheaveFactorDeepGroove + " " + DebugOutput)
                     Catch
                         MsgBox("Error Appending To Hoistman Log File")
                     Finally
                         ' nothing to do
                     End Try
                     Try
-                        Dim atmp As Integer
-                        atmp = MirrorLogFileHandle
-                        PrintLine(atmp, TimeString + " " + SheaveFactorDeepGroove + " " + DebugOutput)
+                        PrintLine(MirrorLogFileHandle, TimeString + " " + SheaveFactorDeepGroove + " " + DebugOutput)
                     Catch
                         MsgBox("Error Appending To Hoistman Log File")
                     Finally
@@ -219,18 +195,14 @@ Partial Public Class LineSizeForm
                             DebugOutput = "New Tension Alarm Value From Acquisition"
                             'Write To Debug File
                             Try
-                                Dim atmp As Integer
-                                atmp = FileHandle
-                                PrintLine(atmp, TimeString + " " + TensionAlarm + " " + DebugOutput)
+                                PrintLine(FileHandle, TimeString + " " + TensionAlarm + " " + DebugOutput)
                             Catch
                                 MsgBox("Error Appending To Hoistman Log File")
                             Finally
                                 ' nothing to do
                             End Try
                             Try
-                                Dim atmp As Integer
-                                atmp = MirrorLogFileHandle
-                                PrintLine(atmp, TimeString + " " + TensionAlarm + " " + DebugOutput)
+                                PrintLine(MirrorLogFileHandle, TimeString + " " + TensionAlarm + " " + DebugOutput)
                             Catch
                                 MsgBox("Error Appending To Hoistman Log File")
                             Finally
@@ -255,18 +227,14 @@ Partial Public Class LineSizeForm
                             DebugOutput = "New Tension Shutdown Value From Acquisition"
                             'Write To Debug File
                             Try
-                                Dim atmp As Integer
-                                atmp = FileHandle
-                                PrintLine(atmp, TimeString + " " + TensionSD + " " + DebugOutput)
+                                PrintLine(FileHandle, TimeString + " " + TensionSD + " " + DebugOutput)
                             Catch
                                 MsgBox("Error Appending To Hoistman Log File")
                             Finally
                                 ' nothing to do
                             End Try
                             Try
-                                Dim atmp As Integer
-                                atmp = MirrorLogFileHandle
-                                PrintLine(atmp, TimeString + " " + TensionSD + " " + DebugOutput)
+                                PrintLine(MirrorLogFileHandle, TimeString + " " + TensionSD + " " + DebugOutput)
                             Catch
                                 MsgBox("Error Appending To Hoistman Log File")
                             Finally

@@ -109,7 +109,7 @@ Partial Public Module MainModule
 
         '**********************Create Sharable Copy Of Log File************************
 
-        lf = CStr(TimeString)
+        lf = TimeString
 
         lf = lf.Remove(2, 1)
         lf = lf.Remove(4, 1)
