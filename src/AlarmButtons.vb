@@ -724,7 +724,7 @@ Public Class AlarmButtons
                     ' depth, and that order is the file's layout.
                     FileOpen(DATFileHandle, DATFileName, OpenMode.Output)
 
-                    If SetTensionScale.BarScale0_15000.Checked = True Then
+                    If SetTensionScale.BarScale0_2000.Checked = True Then
 
                         Write(DATFileHandle, "2000")
 

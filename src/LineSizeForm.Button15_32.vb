@@ -40,11 +40,11 @@ Partial Public Class LineSizeForm
                     TimeDrive = True
                     oCP.ClearBothBuffers()
                     WritePort = "N5"
-                    Dim datStr() As Byte
+                    Dim bytes() As Byte
                     ' The command goes out as ASCII text ended by a carriage return.
-                    datStr = (New System.Text.ASCIIEncoding).GetBytes(WritePort & Chr(13))
+                    bytes = (New System.Text.ASCIIEncoding).GetBytes(WritePort & Chr(13))
                     Try
-                        oCP.WriteToPort(datStr)
+                        oCP.WriteToPort(bytes)
                     Catch ex As Exception
                         MessageBox.Show("Unable To Send N5 To Comm Port!")
                     End Try

@@ -35,13 +35,13 @@ Partial Public Class LineSizeForm
 				TimeDrive = True
 				oCP.ClearBothBuffers()
 				WritePort = "N7"
-				Dim x As System.Text.Encoding
+				Dim encoding As System.Text.Encoding
 				Dim arrWriteBytes() As Byte
 				
-				x = New System.Text.ASCIIEncoding
+				encoding = New System.Text.ASCIIEncoding
 				
 				' The command goes out as ASCII with a carriage return as its terminator.
-				arrWriteBytes = x.GetBytes(WritePort & vbCr)
+				arrWriteBytes = encoding.GetBytes(WritePort & vbCr)
 				
 				Try
 					oCP.WriteToPort(arrWriteBytes) 'TURN COMM PORT ON

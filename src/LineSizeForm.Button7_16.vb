@@ -49,9 +49,9 @@ Partial Public Class LineSizeForm
         WritePort = "N4"
 
         Dim bytesToSend As Byte()
-        Dim reader As New System.Text.ASCIIEncoding
+        Dim encoding As New System.Text.ASCIIEncoding
         ' The command goes out as ASCII text ending in a carriage return.
-        bytesToSend = reader.GetBytes(WritePort & vbCr)
+        bytesToSend = encoding.GetBytes(WritePort & vbCr)
 
         Try
             oCP.WriteToPort(bytesToSend)

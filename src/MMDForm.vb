@@ -63,7 +63,7 @@ Public Class MMDForm
         Me.Close()
     End Sub
 
-    Private Sub Label2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MarkWindowSizeLabel.Click
+    Private Sub MarkWindowSizeLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MarkWindowSizeLabel.Click
 
     End Sub
 

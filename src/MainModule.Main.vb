@@ -784,7 +784,7 @@ Partial Public Module MainModule
 
                 Input(DATFileHandle, szT)                                ' Read Max Tension
                 If szT = "2000" Then
-                    SetTensionScale.BarScale0_15000.Checked = True
+                    SetTensionScale.BarScale0_2000.Checked = True
                     If TensionUnits = "P" Then
                         MainMenu.AxSlider.TicMaxNumber = 2
                         MainMenu.AxSlider.TicLineNum = 10

@@ -65,7 +65,7 @@ Partial Public Class MenuForm
     End Sub
     Private Sub GainLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GainLabel.Click
     End Sub
-    Private Sub MinMax_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Min.Click
+    Private Sub Min_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Min.Click
     End Sub
     Private Sub CCLDepthLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CCLDepthLabel.Click
     End Sub
@@ -155,7 +155,7 @@ Partial Public Class MenuForm
                 DATFileHandle = FreeFile()
                 FileOpen(DATFileHandle, DATFileName, OpenMode.Output)
                 'Begin
-                If SetTensionScale.BarScale0_15000.Checked Then
+                If SetTensionScale.BarScale0_2000.Checked Then
                     Write(DATFileHandle, "2000")                                            '0-20M
                 ElseIf SetTensionScale.BarScale0_5000.Checked Then
                     Write(DATFileHandle, "5000")                                            '0-5M
@@ -271,7 +271,7 @@ Partial Public Class MenuForm
                     DATFileHandle = FreeFile()
                     FileOpen(DATFileHandle, DATFileName, OpenMode.Output)
                     'Begin
-                    If SetTensionScale.BarScale0_15000.Checked Then
+                    If SetTensionScale.BarScale0_2000.Checked Then
                         Write(DATFileHandle, "2000")                                        '0-20M
                     ElseIf SetTensionScale.BarScale0_5000.Checked Then
                         Write(DATFileHandle, "5000")                                        '0-5M
@@ -303,9 +303,9 @@ Partial Public Class MenuForm
             InAxSlider1 = False                 'No Longer In Slider Change
         End If
     End Sub
-    Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Max.Click
+    Private Sub Max_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Max.Click
     End Sub
-    Private Sub TenSDTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SDTextBox.TextChanged
+    Private Sub SDTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SDTextBox.TextChanged
     End Sub
   
     ''' <summary>

@@ -18,7 +18,7 @@ Partial Class ScaleForm
     Friend WithEvents FeetMetersBox As System.Windows.Forms.GroupBox
     Friend WithEvents BarScale0_5000 As System.Windows.Forms.RadioButton
     Friend WithEvents BarScale0_10000 As System.Windows.Forms.RadioButton
-    Friend WithEvents BarScale0_15000 As System.Windows.Forms.RadioButton
+    Friend WithEvents BarScale0_2000 As System.Windows.Forms.RadioButton
     Friend WithEvents BarScale0_20000 As System.Windows.Forms.RadioButton
     Friend WithEvents AnalogBox As System.Windows.Forms.GroupBox
     Friend WithEvents AnalogButton0_500 As System.Windows.Forms.RadioButton
@@ -33,7 +33,7 @@ Partial Class ScaleForm
         Me.FeetMetersBox = New System.Windows.Forms.GroupBox
         Me.BarScale0_5000 = New System.Windows.Forms.RadioButton
         Me.BarScale0_10000 = New System.Windows.Forms.RadioButton
-        Me.BarScale0_15000 = New System.Windows.Forms.RadioButton
+        Me.BarScale0_2000 = New System.Windows.Forms.RadioButton
         Me.BarScale0_20000 = New System.Windows.Forms.RadioButton
         Me.AnalogBox = New System.Windows.Forms.GroupBox
         Me.AnalogButton0_500 = New System.Windows.Forms.RadioButton
@@ -49,7 +49,7 @@ Partial Class ScaleForm
         '
         'FeetMetersBox
         '
-        Me.FeetMetersBox.Controls.Add(Me.BarScale0_15000)
+        Me.FeetMetersBox.Controls.Add(Me.BarScale0_2000)
         Me.FeetMetersBox.Controls.Add(Me.BarScale0_5000)
         Me.FeetMetersBox.Controls.Add(Me.BarScale0_10000)
         Me.FeetMetersBox.Controls.Add(Me.BarScale0_20000)
@@ -60,13 +60,13 @@ Partial Class ScaleForm
         Me.FeetMetersBox.TabStop = False
         Me.FeetMetersBox.Text = "POUNDS"
         '
-        'BarScale0_15000
+        'BarScale0_2000
         '
-        Me.BarScale0_15000.Location = New System.Drawing.Point(24, 32)
-        Me.BarScale0_15000.Name = "BarScale0_15000"
-        Me.BarScale0_15000.Size = New System.Drawing.Size(160, 32)
-        Me.BarScale0_15000.TabIndex = 0
-        Me.BarScale0_15000.Text = "0-2000"
+        Me.BarScale0_2000.Location = New System.Drawing.Point(24, 32)
+        Me.BarScale0_2000.Name = "BarScale0_2000"
+        Me.BarScale0_2000.Size = New System.Drawing.Size(160, 32)
+        Me.BarScale0_2000.TabIndex = 0
+        Me.BarScale0_2000.Text = "0-2000"
         '
         'BarScale0_5000
         '

@@ -263,7 +263,7 @@ Public Class StretchParamsForm
                     MessageBox.Show("Unable To Read d From Comm Port!")
                     Exit Sub
                 End If
-                Dim whole_string As Object = oCP.InputStreamString
+                Dim whole_string As String = oCP.InputStreamString
                 Dim i, step_size As Integer
                 Dim one_piece As String
                 ' The first 9-character field is kept as received and is never converted to

@@ -20,13 +20,12 @@ Public Class TensionButtonForm
 
     Private Sub TenScaleButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TenScaleButton.Click
         ' In kilograms each choice is relabelled to half its pound range. For example, 0-5000 lb
-        ' shows 0-2500 and the 0-1000 meter button shows 0-500. The control named BarScale0_15000
-        ' stands for the 0-2000 pound range in every branch here.
+        ' shows 0-2500 and the 0-1000 meter button shows 0-500.
         If TensionUnits = "P" Then
             SetTensionScale.FeetMetersBox.Text = "POUNDS"
             SetTensionScale.BarScale0_5000.Text = "0-5000"
             SetTensionScale.BarScale0_10000.Text = "0-10000"
-            SetTensionScale.BarScale0_15000.Text = "0-2000"
+            SetTensionScale.BarScale0_2000.Text = "0-2000"
             SetTensionScale.BarScale0_20000.Text = "0-20000"
             SetTensionScale.AnalogButton0_1000.Text = "0-1000"
             SetTensionScale.AnalogButton0_500.Text = "0-500"
@@ -34,7 +33,7 @@ Public Class TensionButtonForm
             SetTensionScale.FeetMetersBox.Text = "KILOGRAMS"
             SetTensionScale.BarScale0_5000.Text = "0-2500"
             SetTensionScale.BarScale0_10000.Text = "0-5000"
-            SetTensionScale.BarScale0_15000.Text = "0-1000"
+            SetTensionScale.BarScale0_2000.Text = "0-1000"
             SetTensionScale.BarScale0_20000.Text = "0-10000"
             SetTensionScale.AnalogButton0_1000.Text = "0-500"
             SetTensionScale.AnalogButton0_500.Text = "0-250"
@@ -57,7 +56,7 @@ Public Class TensionButtonForm
             MainMenu.AxSlider.Max = 10000
             MainMenu.TenAlarmBar.Maximum = 10000
             MainMenu.AxSlider.TicEnd = 10000
-        ElseIf SetTensionScale.BarScale0_15000.Checked Then
+        ElseIf SetTensionScale.BarScale0_2000.Checked Then
             MainMenu.AxSlider.TicMaxNumber = 2
             MainMenu.AxSlider.TicLineNum = 10
             MainMenu.AxSlider.Max = 2000
@@ -83,7 +82,7 @@ Public Class TensionButtonForm
                 MainMenu.AxSlider.Max = 5000
                 MainMenu.TenAlarmBar.Maximum = 5000
                 MainMenu.AxSlider.TicEnd = 10000
-            ElseIf SetTensionScale.BarScale0_15000.Checked Then
+            ElseIf SetTensionScale.BarScale0_2000.Checked Then
                 MainMenu.AxSlider.TicMaxNumber = 1
                 MainMenu.AxSlider.TicLineNum = 10
                 MainMenu.AxSlider.Max = 1000
@@ -139,7 +138,7 @@ Public Class TensionButtonForm
             FileOpen(DATFileHandle, DATFileName, OpenMode.Output)
             ' The pound figure is saved whatever TensionUnits is, so the file always holds 2000,
             ' 5000, 10000 or 20000.
-            If SetTensionScale.BarScale0_15000.Checked Then
+            If SetTensionScale.BarScale0_2000.Checked Then
                 Write(DATFileHandle, "2000")
             ElseIf SetTensionScale.BarScale0_5000.Checked Then
                 Write(DATFileHandle, "5000")

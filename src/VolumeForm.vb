@@ -52,7 +52,7 @@ Public Class VolumeForm
             ' order.
             FileOpen(DATFileHandle, DATFileName, OpenMode.Output)
 
-            If SetTensionScale.BarScale0_15000.Checked = True Then
+            If SetTensionScale.BarScale0_2000.Checked = True Then
                 Write(DATFileHandle, "2000")
             Else
                 If SetTensionScale.BarScale0_5000.Checked = True Then
